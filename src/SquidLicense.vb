@@ -49,7 +49,7 @@ Public Class SquidLicense
         Dim LicenseCountX = "0"
         Dim Datatoreturn As String = ""
         Try
-            Dim request As WebRequest = WebRequest.Create("https://license.example/api/api.php?LICENSECHECK=" & UserDataEncoded)
+            Dim request As WebRequest = WebRequest.Create(My.Settings.LicenseServer & "?LICENSECHECK=" & UserDataEncoded)
             Dim response As WebResponse = request.GetResponse()
             ' Get the stream containing content returned by the server.
             Dim dataStream As Stream = response.GetResponseStream()

@@ -43,6 +43,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://license.example/api/api.php")>  _
+        Public ReadOnly Property LicenseServer() As String
+            Get
+                Return CType(Me("LicenseServer"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
