@@ -16,7 +16,7 @@ Public Class Form1
         myICC = objHost
         SquidLicense = New SquidLicense(objHost)
     End Sub
-    Private Sub View_Meun_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub View_Menu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         SquidLicense.CheckLicense(LicenseCount, LicenseUsed, LicenseFree, LicenseDate, WeAreExpired)
 
         Dim ParsedDate As DateTime
