@@ -26,7 +26,7 @@ Public Class Form1
             lbl_LicenseDate.Text = LicenseDate
         End If
         lbl_licensecount.Text = String.Format("{0}", LicenseCount)
-        lbl_PGUID.Text = String.Format("{0}", PGUID)
+        lbl_PGUID.Text = PGUID
 
         If WeAreExpired = False Then
             pbox_Expired.Image = My.Resources.green
