@@ -6,7 +6,7 @@ Imports Xunit
 Imports Host = ControlCenter.ControlCenter
 
 ' One class, so that the tests share the licence server's port, the settings and the console one at a time.
-Public Class JobTests
+Public Class PluginTests
     ' Runs the action with the licence server stand-in up, and gives back the client line that it received.
     Private Shared Function WithLicenseServer(action As Action) As String
         Using listener As New HttpListener()
